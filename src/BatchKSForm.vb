@@ -42,7 +42,7 @@ Partial Public Class BatchKSForm
             fso = CreateObject("Scripting.FileSystemObject")
             ' Only an existing folder updates the file and folder lists, so a partly typed path
             ' changes nothing.
-            If fso.folderexists(ArcMapFolder) Then
+            If fso.folderexists(ArcMapFolder.Text) Then
                 File1.Path = ArcMapFolder.Text
                 File1.Refresh()
                 ArcMapDirSearch.Path = ArcMapFolder.Text

@@ -16,7 +16,7 @@ Public Class NewRefForm
         Dim fs As Object
         Try
             fs = CreateObject("Scripting.FileSystemObject")
-            If fs.folderexists(ArcMapFolder) Then
+            If fs.folderexists(ArcMapFolder.Text) Then
                 ArcMapFolder.Text = ArcMapDirSearch.Path
                 File1.Path = ArcMapFolder.Text
             Else

@@ -101,6 +101,7 @@ Public Class clsAddBatchKSstream
         ' Option Strict Off makes this a run-time cast, so a hook that is not an IApplication
         ' throws InvalidCastException here.
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 

@@ -96,6 +96,7 @@ Public Class clsAddlayer90
 
     Private Sub ICommand_OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.SystemUI.ICommand.OnCreate
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 

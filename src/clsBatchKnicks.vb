@@ -98,6 +98,7 @@ Public Class clsBatchKnicks
         ' Option Strict Off makes this a run-time cast, so a hook that is not an IApplication
         ' throws InvalidCastException.
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 

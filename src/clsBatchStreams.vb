@@ -99,6 +99,7 @@ Public Class clsBatchStreams
         ' Option Strict Off makes this a run-time cast, so a hook that is not an IApplication
         ' throws InvalidCastException.
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 

@@ -104,11 +104,13 @@ Public Class clsHelpPage
         ' Option Strict Off makes this a run-time cast, so a hook that is not an IApplication
         ' throws InvalidCastException.
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 
     Private Sub ICommand_OnClick() Implements ESRI.ArcGIS.SystemUI.ICommand.OnClick
-     
-
+        Using HelpForm As New frmHelpForm
+            HelpForm.ShowDialog()
+        End Using
     End Sub
 End Class

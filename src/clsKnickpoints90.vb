@@ -94,6 +94,7 @@ Public Class clsKnickpoints90
 
     Private Sub ICommand_OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.SystemUI.ICommand.OnCreate
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
 
     End Sub
 
@@ -147,6 +148,9 @@ Public Class clsKnickpoints90
 
             ' Nothing is imported after this dialog closes, so the command has to be clicked
             ' again.
+            If formParameterFrm Is Nothing Then
+                formParameterFrm = New ParameterFrm
+            End If
             formParameterFrm.ShowDialog()
 
         End If

@@ -94,6 +94,7 @@ Public Class clsMutipleknickpts
 
     Private Sub ICommand_OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.SystemUI.ICommand.OnCreate
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
     End Sub
 
     Private Sub ICommand_OnClick() Implements ESRI.ArcGIS.SystemUI.ICommand.OnClick

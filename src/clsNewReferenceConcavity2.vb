@@ -77,6 +77,7 @@ Imports ESRI.ArcGIS.ArcMapUI
     End Property
     Private Sub ICommand_OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.SystemUI.ICommand.OnCreate
         m_pApp = CType(hook, IApplication)
+        GlobalVars.theAppReference = m_pApp
     End Sub
     Private Sub ICommand_OnClick() Implements ESRI.ArcGIS.SystemUI.ICommand.OnClick
         Try

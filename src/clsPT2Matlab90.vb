@@ -91,7 +91,7 @@ Imports ESRI.ArcGIS.Controls
             '-Cursor displayed when the tool is active and the mouse is moved over the view.
             If m_bToolInUse = True Then
                 ITool_Cursor = System.Windows.Forms.Cursors.Cross.GetHashCode
-                ITool_Cursor = CInt(GlobalVars.formfrmResources.imlClsPT2Matlab90.Images.Item("Active"))
+                ITool_Cursor = CType(GlobalVars.formfrmResources.imlClsPT2Matlab90.Images.Item("Active"), Bitmap).GetHicon().ToInt32()
             Else
                 ITool_Cursor = System.Windows.Forms.Cursors.Cross.GetHashCode
             End If
@@ -99,6 +99,7 @@ Imports ESRI.ArcGIS.Controls
     End Property
     Private Sub ICommand_OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.SystemUI.ICommand.OnCreate
         m_pApp = hook
+        GlobalVars.theAppReference = m_pApp
     End Sub
 
     ''' <summary>
