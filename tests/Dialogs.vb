@@ -10,19 +10,25 @@ Public Class Dialogs
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly Timer As New Timer With {.Interval = 20}
     Private Visible As New HashSet(Of Form)
+    Private ReadOnly Since As New Dictionary(Of Form, Date)
 
     Public Sub New(ByVal handler As Action(Of Form))
         AddHandler Timer.Tick, Sub()
                                    Dim shown = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
-                                   For Each form In shown.Where(Function(f) Not Visible.Contains(f))
+                                   ' while a message box is open, the forms beneath it wait
+                                   Dim boxes = shown.Where(AddressOf IsMessageBox).ToList()
+                                   For Each form In If(boxes.Count > 0, boxes, shown).Where(Function(f) Not Visible.Contains(f))
                                        Seen.Add(form.Text & ": " & MessageText(form))
-                                       If IsMessageBox(form) Then
-                                           form.BeginInvoke(New Action(AddressOf form.Close))
-                                       Else
-                                           handler(form)
-                                       End If
+                                       Since(form) = Date.Now
+                                       If IsMessageBox(form) Then Close(form) Else handler(form)
                                    Next
-                                   Visible = New HashSet(Of Form)(shown)
+                                   Visible = New HashSet(Of Form)(If(boxes.Count > 0, Visible.Intersect(shown).Union(boxes), shown))
+                                   ' a window the handler left open fails the test instead of blocking it
+                                   For Each form In Visible.Where(Function(f) Date.Now - Since(f) > TimeSpan.FromSeconds(15))
+                                       Seen.Add("Left open: " & form.Text)
+                                       Since(form) = Date.MaxValue.AddDays(-1)
+                                       Close(form)
+                                   Next
                                End Sub
         Timer.Start()
     End Sub

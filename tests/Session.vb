@@ -53,6 +53,11 @@ Public Class Session
         Return Path.Combine(Folder, name)
     End Function
 
+    ''' <summary>A shapefile of the working folder, read through the package, outside the stand-in.</summary>
+    Public Function ReadShapefile(ByVal name As String) As NetTopologySuite.Features.Feature()
+        Return NetTopologySuite.IO.Esri.Shapefile.ReadAllFeatures(Path.Combine(Folder, name))
+    End Function
+
     ''' <summary>Runs Set Parameters as a user does: fills the dialog of the toolbar's first button and saves.</summary>
     Public Sub SetParameters()
         Using New Dialogs(Sub(form)
