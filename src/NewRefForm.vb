@@ -32,7 +32,7 @@ Public Class NewRefForm
     Private Sub ArcMapFolder_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ArcMapFolder.TextChanged
         Try
             ' Runs on every text change, including those made by the other handlers.
-            ArcMapDirSearch.Path = Drive1.Drive
+            If CreateObject("Scripting.FileSystemObject").FolderExists(ArcMapFolder.Text) Then ArcMapDirSearch.Path = ArcMapFolder.Text
         Catch ex As Exception
 
             MsgBox(ex.ToString(), MsgBoxStyle.Critical, "Underlying code error")
@@ -83,8 +83,8 @@ Public Class NewRefForm
                 formParameterFrm = New ParameterFrm
             End If
             NewRefConcav.Text = ""
-            ' Order matters: setting the folder text fires TextChanged, which points the directory
-            ' list at the drive root, so the parameter form's path is applied after that.
+            ' Setting the folder text fires TextChanged, which points the directory list at that
+            ' folder when it exists; the parameter form's path is applied after that.
             Drive1.Drive = formParameterFrm.Drive1.Drive
             ArcMapFolder.Text = formParameterFrm.ArcMapFolder.Text
             ArcMapDirSearch.Path = formParameterFrm.ArcMapDirSearch.Path

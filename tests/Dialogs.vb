@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Answers the modal windows a job opens. A WinForms timer, running in the dialog's own message loop,
 ''' hands each window that has become visible to the test's handler and records its title and text.
-''' The handler's clicks are posted, so they run in the dialog's loop and not inside the timer.
+''' The handler is posted, so it and what it opens run in the dialog's loop and not inside the timer.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -20,7 +20,7 @@ Public Class Dialogs
                                    For Each form In If(boxes.Count > 0, boxes, shown).Where(Function(f) Not Visible.Contains(f))
                                        Seen.Add(form.Text & ": " & MessageText(form))
                                        Since(form) = Date.Now
-                                       If IsMessageBox(form) Then Close(form) Else handler(form)
+                                       If IsMessageBox(form) Then Close(form) Else form.BeginInvoke(handler, form)
                                    Next
                                    Visible = New HashSet(Of Form)(If(boxes.Count > 0, Visible.Intersect(shown).Union(boxes), shown))
                                    ' a window the handler left open fails the test instead of blocking it
@@ -33,11 +33,7 @@ Public Class Dialogs
         Timer.Start()
     End Sub
 
-    Public Shared Sub Click(ByVal button As Button)
-        button.BeginInvoke(New Action(AddressOf button.PerformClick))
-    End Sub
-
-    Public Shared Sub Close(ByVal form As Form)
+    Private Shared Sub Close(ByVal form As Form)
         form.BeginInvoke(New Action(AddressOf form.Close))
     End Sub
 

@@ -27,11 +27,9 @@ Public Class ImportTests
                                              CType(picture.Controls("AppendOrNot"), CheckBox).Checked = True
                                              picture.Controls("NewShapefile").Text = appendTo
                                          End If
-                                         form.BeginInvoke(Sub()
-                                                              If selectAll Then CType(picture.Controls("SelectAll"), Button).PerformClick()
-                                                              CType(picture.Controls(If(TypeOf form Is SelectStreamsForm, "BatchStreams", "BatchKnicks")), Button).PerformClick()
-                                                              form.Close()
-                                                          End Sub)
+                                         If selectAll Then CType(picture.Controls("SelectAll"), Button).PerformClick()
+                                         CType(picture.Controls(If(TypeOf form Is SelectStreamsForm, "BatchStreams", "BatchKnicks")), Button).PerformClick()
+                                         form.Close()
                                      End Sub)
             Session.Command(Of T)().OnClick()
             Return dialogs.Seen

@@ -54,16 +54,14 @@ Public Class ParameterTests
         Dim handler = Sub(form As Form)
                           If TypeOf form Is ParameterFrm Then
                               CType(form, ParameterFrm).ArcMapFolder.Text = Session.Folder
-                              Dialogs.Click(CType(form, ParameterFrm).ImportParameters)
+                              CType(form, ParameterFrm).ImportParameters.PerformClick()
                           ElseIf TypeOf form Is InputParamFrm Then
                               Dim importer = CType(form, InputParamFrm)
                               importer.ImportParametersFileList.SelectedItem = name
                               ' the import, and its message if it fails, then both dialogs are closed
-                              importer.BeginInvoke(Sub()
-                                                       importer.FileImporter.PerformClick()
-                                                       importer.Close()
-                                                       GlobalVars.formParameterFrm.Close()
-                                                   End Sub)
+                              importer.FileImporter.PerformClick()
+                              importer.Close()
+                              GlobalVars.formParameterFrm.Close()
                           End If
                       End Sub
         Using dialogs As New Dialogs(handler)

@@ -21,15 +21,13 @@ Public Class SelectPointsTests
         Using dialogs As New Dialogs(Sub(form)
                                          Dim picking = TryCast(form, PickingPtFrm)
                                          If picking Is Nothing Then
-                                             Dialogs.Close(form)
+                                             form.Close()
                                              Return
                                          End If
                                          picking.NameOfSegment.Text = name
                                          ' a name is submitted and the dialog hides; without one, it is closed after the warning
-                                         picking.BeginInvoke(Sub()
-                                                                 Call If(closeFile, picking.savePTquit, picking.savePT).PerformClick()
-                                                                 picking.Close()
-                                                             End Sub)
+                                         Call If(closeFile, picking.savePTquit, picking.savePT).PerformClick()
+                                         picking.Close()
                                      End Sub)
             tool.OnClick()
             CType(tool, ITool).OnMouseUp(1, 0, X, Y)

@@ -16,6 +16,9 @@ Public Class Session
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
+        For Each form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Close()
+        Next
         For Each field In GetType(GlobalVars).GetFields()
             field.SetValue(Nothing, If(field.FieldType.IsValueType, Activator.CreateInstance(field.FieldType), Nothing))
         Next
@@ -69,7 +72,7 @@ Public Class Session
                               parameters.SmoothingWindow.Text = "250"
                               parameters.SamplingInterval.Text = "12"
                               parameters.RemoveSpikes.Checked = True
-                              Dialogs.Click(parameters.SaveParameters)
+                              parameters.SaveParameters.PerformClick()
                           End Sub)
             Command(Of clsParameters90)().OnClick()
         End Using

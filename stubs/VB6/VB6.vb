@@ -111,7 +111,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
         ''' <summary>Lists the files again.</summary>
-        Public Overrides Sub Refresh()
+        Public Shadows Sub Refresh()
             Items.Clear()
             Dim names = FilePattern.Split(";"c).SelectMany(Function(p) Directory.GetFiles(FolderPath, p.Trim())).Select(Function(f) IO.Path.GetFileName(f))
             Items.AddRange(names.Distinct().OrderBy(Function(n) n, StringComparer.OrdinalIgnoreCase).ToArray())
