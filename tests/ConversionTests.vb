@@ -9,7 +9,7 @@ Imports Profiler1
 ''' (clsNewReferenceConcavity2 and clsNewReferenceConcavity, NewRefForm).
 ''' </summary>
 Public Class ConversionTests
-    Private ReadOnly Session As New Session
+    Inherits SessionTests
 
     ''' <summary>Opens a form by its command, types a folder into it, picks a file, fills a box and clicks.</summary>
     Private Function Run(Of T As New)(ByVal folder As String, ByVal file As String, ByVal box As String, ByVal text As String, ByVal button As String) As List(Of String)

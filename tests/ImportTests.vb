@@ -7,7 +7,7 @@ Imports Profiler1
 ''' SelectKnicksForm): the streams of location_ij.txt that Matlab wrote files for become shapefiles and layers.
 ''' </summary>
 Public Class ImportTests
-    Private ReadOnly Session As New Session
+    Inherits SessionTests
 
     Public Sub New()
         Session.SetParameters()

@@ -3,7 +3,7 @@ Imports Profiler1
 
 ''' <summary>Set Parameters (clsParameters90, ParameterFrm) and the import of a parameter file (InputParamFrm).</summary>
 Public Class ParameterTests
-    Private ReadOnly Session As New Session
+    Inherits SessionTests
 
     <Fact>
     Public Sub SavingWritesTheParameterFileAndSetsTheGlobals()

@@ -9,7 +9,7 @@ Imports Profiler1
 ''' 500000, 4100000), so a pixel is a metre.
 ''' </summary>
 Public Class SelectPointsTests
-    Private ReadOnly Session As New Session
+    Inherits SessionTests
 
     Public Sub New()
         CType(Session.Map.ScreenDisplay.DisplayTransformation, DisplayTransformation).DeviceFrame = New Drawing.Size(180, 150)

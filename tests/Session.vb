@@ -11,6 +11,7 @@ Imports Profiler1
 ''' working folder, and the add-in's globals as they are when it is first loaded.
 ''' </summary>
 Public Class Session
+    Implements IDisposable
     Public ReadOnly App As New ESRI.ArcGIS.Framework.Application
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "profiler-" & Path.GetRandomFileName())
 
@@ -32,6 +33,12 @@ Public Class Session
             Return CType(App.Document, IMxDocument).FocusMap
         End Get
     End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If GlobalVars.theFile IsNot Nothing Then GlobalVars.theFile.Close()
+        If GlobalVars.theProjectFile IsNot Nothing Then GlobalVars.theProjectFile.Close()
+        Directory.Delete(Folder, True)
+    End Sub
 
     ''' <summary>Creates a command as the host does, from its class, handing it the application.</summary>
     Public Function Command(Of T As New)() As ICommand
@@ -76,5 +83,14 @@ Public Class Session
                           End Sub)
             Command(Of clsParameters90)().OnClick()
         End Using
+    End Sub
+End Class
+
+''' <summary>A test class with a session of its own for each test.</summary>
+Public MustInherit Class SessionTests
+    Implements IDisposable
+    Protected ReadOnly Session As New Session
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Session.Dispose()
     End Sub
 End Class

@@ -6,7 +6,7 @@ Imports Profiler1
 ''' clsMutipleknickpts) and the Help Page (clsHelpPage).
 ''' </summary>
 Public Class StreamCommandTests
-    Private ReadOnly Session As New Session
+    Inherits SessionTests
 
     Private Function Click(Of T As New)() As List(Of String)
         Using dialogs As New Dialogs(Sub(form) form.Close())
