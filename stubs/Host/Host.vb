@@ -24,6 +24,12 @@ Module Program
                 layerFiles.Add(args(i))
             End If
         Next
+        ' The add-in's own dependencies are found beside it, as the add-in's registered code base gives them.
+        Dim addInFolder = IO.Path.GetDirectoryName(IO.Path.GetFullPath(args(0)))
+        AddHandler AppDomain.CurrentDomain.AssemblyResolve, Function(s, e)
+                                                                Dim file = IO.Path.Combine(addInFolder, New AssemblyName(e.Name).Name & ".dll")
+                                                                Return If(IO.File.Exists(file), Assembly.LoadFrom(file), Nothing)
+                                                            End Function
         Application.Run(New HostWindow(Assembly.LoadFrom(args(0)), added, layerFiles))
     End Sub
 End Module
@@ -48,7 +54,10 @@ Public Class HostWindow
         AddHandler CType(doc.CurrentContentsView, ContentsView).Refreshed, AddressOf ListLayers
         AddHandler MapWindow.Resize, Sub() CType(doc.ActiveView.ScreenDisplay.DisplayTransformation, DisplayTransformation).DeviceFrame = MapWindow.ClientSize
         AddHandler MapWindow.MouseDown, Sub(s, e) If ActiveTool IsNot Nothing Then ActiveTool.OnMouseDown(MouseButton(e), ShiftState(), e.X, e.Y)
-        AddHandler MapWindow.MouseUp, Sub(s, e) If ActiveTool IsNot Nothing Then ActiveTool.OnMouseUp(MouseButton(e), ShiftState(), e.X, e.Y)
+        AddHandler MapWindow.MouseUp, Sub(s, e)
+                                          If ActiveTool IsNot Nothing Then ActiveTool.OnMouseUp(MouseButton(e), ShiftState(), e.X, e.Y)
+                                          Enabled = True
+                                      End Sub
 
         ' As an installer would, run the add-in's COM registration functions.
         For Each type In addIn.GetTypes()
@@ -91,6 +100,8 @@ Public Class HostWindow
         AddHandler button.Click, Sub()
                                      If TypeOf command Is ITool Then ActiveTool = CType(command, ITool)
                                      command.OnClick()
+                                     ' Mono leaves this window disabled when a modal dialog ends by hiding, as the add-in's do
+                                     Enabled = True
                                  End Sub
         Bar.Controls.Add(button)
     End Sub
