@@ -176,7 +176,8 @@ Partial Public Class BatchKSForm
             pStepProgressor = pProDlgFact.Create(pTrackCancel, iTot)
 
             'read the auto KS data file
-            lastGroupIdx = 0
+            ' No stream has index -1, so the first line's segment from (lastx, lasty) is not added.
+            lastGroupIdx = -1
             lastksn = -99999
             lastx = 0
             lasty = 0
@@ -210,7 +211,7 @@ Partial Public Class BatchKSForm
                 filename = txtxNewShapefileName.Text & ".shp"
                 fs.deletefile(PathName & "\" & filename)
             End If
-            PathName = ArcMapDirSearch.Path
+            PathName = ArcMapFolder.Text
             If fs.FileExists(PathName & "\" & txtxNewShapefileName.Text & ".shx") Then
                 filename = txtxNewShapefileName.Text & ".shx"
                 fs.deletefile(PathName & "\" & filename)
@@ -314,6 +315,7 @@ Partial Public Class BatchKSForm
                     Else
                         polyline = True
                         Z1 = Z
+                        MinArea = Z
                     End If
                     'NOTE "NEW FEATURE NEEDS TO BE CREATED TO LOAD SECOND SHAPEFILE PIECE
                     pFeat = GlobalFeatClass.CreateFeature
@@ -347,6 +349,7 @@ Partial Public Class BatchKSForm
                 lastx = X
                 lasty = Y
 
+                pStepProgressor.Step()
                 ' Continue turns False once the user cancels in the progress dialog. Returning
                 ' here leaves the feature in progress unstored and adds no layer to the map.
                 cont = pTrackCancel.Continue
@@ -395,6 +398,10 @@ Partial Public Class BatchKSForm
             GC.Collect()
         Catch excep As System.Exception
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
+        Finally
+            If Not FileNum Is Nothing Then FileNum.Close()
+            ' The normal path hides the dialog itself and clears pStepProgressor.
+            If Not pStepProgressor Is Nothing Then CType(pStepProgressor, IProgressDialog2).HideDialog()
         End Try
     End Sub
 

@@ -116,6 +116,7 @@ Public Class InputParamFrm
         Exit Sub
 importerror:
         MsgBox(Err.Description, MsgBoxStyle.Information, "Importing Parameter File")
+        If Not ARC Is Nothing Then ARC.Close()
 
     End Sub
 	

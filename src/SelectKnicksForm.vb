@@ -163,6 +163,7 @@ Public Class SelectKnicksForm
     ''' toggle and the list is rebuilt twice. Keep the two handlers identical.
     ''' </summary>
     Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged
+        Dim RecCt As Object
         Try
             Dim Len1 As Object
             Dim objFile As Object
@@ -170,7 +171,6 @@ Public Class SelectKnicksForm
             Dim fs As Object
             Dim InitialFolder As String
             Dim myFolder As Object
-            Dim RecCt As Object
             Dim StringRead() As String
             Dim Items As String
             Dim ImportSuccess As Boolean
@@ -228,6 +228,7 @@ Public Class SelectKnicksForm
                 RecCt = Nothing
             End If
         Catch excep As System.Exception
+            If Not RecCt Is Nothing Then RecCt.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub
@@ -275,10 +276,10 @@ Public Class SelectKnicksForm
         End Try
     End Sub
     Private Sub SelectKnicksForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-
+        Dim RecCt As Object
         Try
             Dim i, n As Integer
-            Dim RecCt, fs As Object
+            Dim fs As Object
             Dim StringRead() As String
             Dim Items As String
             Dim ImportSuccess As Boolean
@@ -342,6 +343,7 @@ Public Class SelectKnicksForm
             fs = Nothing
             RecCt = Nothing
         Catch excep As System.Exception
+            If Not RecCt Is Nothing Then RecCt.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub
@@ -426,14 +428,14 @@ Public Class SelectKnicksForm
 
 
             Dim sInWSFs As IArray = MakeArray(sInWSFProgID, sInDir)
-            ' bOverwrite True makes MakeFCName delete any existing output of this name before the
-            ' merge writes it.
-            Dim sOutDS As IName = MakeFCName(sOutWSFProgID, sOutDir, sOutName, True)
-            If sInWSFs.Count = 0 Then
+            If sInWSFs Is Nothing OrElse sInWSFs.Count = 0 Then
                 MsgBox("no shapefiles selected: " & sInDir)
                 ShowStopper = False
                 Return Nothing
             End If
+            ' bOverwrite True makes MakeFCName delete any existing output of this name before the
+            ' merge writes it.
+            Dim sOutDS As IName = MakeFCName(sOutWSFProgID, sOutDir, sOutName, True)
             Dim pBGP As IBasicGeoprocessor = New BasicGeoprocessor
             Dim outDS As IFeatureClass
 
@@ -507,7 +509,7 @@ Public Class SelectKnicksForm
             If AppendOrNot.CheckState = System.Windows.Forms.CheckState.Checked Then
                 FLayer = New ESRI.ArcGIS.Carto.FeatureLayerClass
                 FLayer.FeatureClass = inputws.OpenFeatureClass(File1.FileName)
-                FLayer.Name = inputws.OpenFeatureClass(File1.FileName & "_knick").AliasName
+                FLayer.Name = inputws.OpenFeatureClass(File1.FileName).AliasName
                 MyArray.Add(FLayer)
             End If
 
@@ -611,6 +613,7 @@ Public Class SelectKnicksForm
         End Try
     End Sub
     Private Sub Check1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.CheckedChanged
+        Dim RecCt As Object
         Try
             Dim Len1 As Object
             Dim objFile As Object
@@ -618,7 +621,6 @@ Public Class SelectKnicksForm
             Dim fs As Object
             Dim InitialFolder As String
             Dim myFolder As Object
-            Dim RecCt As Object
             Dim StringRead() As String
             Dim Items As String
             Dim ImportSuccess As Boolean
@@ -663,6 +665,7 @@ Public Class SelectKnicksForm
                 RecCt = Nothing
             End If
         Catch excep As System.Exception
+            If Not RecCt Is Nothing Then RecCt.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub
@@ -725,14 +728,13 @@ Public Class SelectKnicksForm
         Try
 
             Dim filesyst As Object = CreateObject("Scripting.FileSystemObject")
-            ' If ArcMapFolder does not hold an existing folder, the method exits before File1.Path
-            ' is updated, so the file list keeps its old folder.
+            ' File1 lists the output folder even when ArcMapFolder does not hold an existing folder.
+            File1.Path = lblFolderDir.Text
             If filesyst.folderexists(ArcMapFolder.Text) = True Then
                 ArcMapDirSearch.Path = ArcMapFolder.Text
             Else
                 Exit Sub
             End If
-            File1.Path = lblFolderDir.Text
         Catch excep As System.Exception
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try

@@ -480,12 +480,11 @@ Public Sub Appender()
 End Sub
 
 ''' <summary>
-''' sOutDir is ByRef and Appender passes formParameterFrm.ArcMapFolder.Text, a property, so VB
-''' copies lblFolderDir.Text back into that text box when Merge returns, on the early exits after
-''' this point as well.
+''' sOutDir is ByVal: Appender passes formParameterFrm.ArcMapFolder.Text, which keeps its text when
+''' Merge replaces sOutDir with lblFolderDir.Text.
 ''' </summary>
 Public Function Merge(ByRef sInWSFProgID As String, ByRef sInDir As String, _
-          ByRef sOutWSFProgID As String, ByRef sOutDir As String, ByRef sOutName As String) As IFeatureClass
+          ByRef sOutWSFProgID As String, ByVal sOutDir As String, ByRef sOutName As String) As IFeatureClass
 
     'get input rows:
     If Dir(sInDir, Microsoft.VisualBasic.FileAttribute.Directory) = "" Then
@@ -505,15 +504,15 @@ Public Function Merge(ByRef sInWSFProgID As String, ByRef sInDir As String, _
     pInRows = MakeArray(sInWSFProgID, sInDir)
     'get output Fields
     Dim pOutName As IName
-    ' With bOverwrite True, any existing output of that name is deleted here, before the
-    ' empty-input check below, so an empty stream list still removes the old target.
-    pOutName = MakeFCName(sOutWSFProgID, sOutDir, sOutName, True)
     If pInRows.Count = 0 Then
         MsgBox("no shapefiles selected: " & sInDir)
         Merge = Nothing
         ShowStopper = False
         Exit Function
     End If
+    ' With bOverwrite True, any existing output of that name is deleted here, after the
+    ' empty-input check above, so an empty stream list keeps the old target.
+    pOutName = MakeFCName(sOutWSFProgID, sOutDir, sOutName, True)
     Dim pGP As IBasicGeoprocessor
     pGP = New BasicGeoprocessor
     'the second parameter is hardwired
@@ -793,14 +792,14 @@ Private Sub btnGetOutputFolder_Click(ByVal sender As System.Object, ByVal e As S
     Dim fso As Object
     Try
         fso = CreateObject("Scripting.FileSystemObject")
-        ' The folder picked above is kept even when this check exits. Only the File1 refresh is
-        ' skipped when ArcMapFolder.Text is not an existing folder.
+        ' File1 lists the folder picked above even when ArcMapFolder.Text is not an existing
+        ' folder.
+        File1.Path = lblFolderDir.Text
         If fso.folderexists(ArcMapFolder.Text) Then
             ArcMapDirSearch.Path = ArcMapFolder.Text
         Else
             Exit Sub
         End If
-        File1.Path = lblFolderDir.Text
     Catch ex As System.Exception
         MsgBox(ex.ToString, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Underlying code error")
     End Try

@@ -125,27 +125,30 @@ Public Class clsMutipleknickpts
             Dim streamnameex As String
             ' Reads to the end of the file. An empty file runs the loop zero times and imports
             ' nothing.
-            Do While locationij.atendofstream = False
+            Try
+                Do While locationij.atendofstream = False
 
-                TextLine = locationij.readline
-                ' Blank lines are skipped. A non-blank line with fewer than five space-separated
-                ' fields throws IndexOutOfRangeException.
-                If TextLine <> "" Then
-                    SplitLine = Split(TextLine, " ")
-                    streamnameex = SplitLine(4)
+                    TextLine = locationij.readline
+                    ' Blank lines are skipped. A non-blank line with fewer than five space-separated
+                    ' fields throws IndexOutOfRangeException.
+                    If TextLine <> "" Then
+                        SplitLine = Split(TextLine, " ")
+                        streamnameex = SplitLine(4)
                
-                    ' For stream Creek1 this checks "<ArcMapFolder>\Creek1_knick.txt". Streams
-                    ' without that file are skipped with no message.
-                    If FSO.FileExists(formParameterFrm.ArcMapFolder.Text & "\" & streamnameex & "_knick.txt") Then
+                        ' For stream Creek1 this checks "<ArcMapFolder>\Creek1_knick.txt". Streams
+                        ' without that file are skipped with no message.
+                        If FSO.FileExists(formParameterFrm.ArcMapFolder.Text & "\" & streamnameex & "_knick.txt") Then
 
-                        Dim bReturn As Boolean = pProfilerCls.AddKnickPts(streamnameex)
+                            Dim bReturn As Boolean = pProfilerCls.AddKnickPts(streamnameex)
 
+                        End If
                     End If
-                End If
-            Loop
-                ' Closed only after every line is read. Unlike clsKnickpoints90, no completion
-                ' message is shown.
+                Loop
+            Finally
+                ' Closed after every line is read, or when a line throws. Unlike clsKnickpoints90,
+                ' no completion message is shown.
                 locationij.Close()
+            End Try
 
          
         Else

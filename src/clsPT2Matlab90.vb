@@ -164,8 +164,8 @@ Imports ESRI.ArcGIS.Controls
             boolReturn = clsProfiler.SendPt2Matlab(pPt)
 
             'Write out a status into the messages box
-            If GlobalVars.IsExpert = False Then
-                ' Expert users skip this confirmation.
+            If boolReturn And GlobalVars.IsExpert = False Then
+                ' Expert users skip this confirmation, and a point that could not be sent gets none.
                 VB.MsgBox("A file is ready for Matlab to read", , "Profile Tool")
             End If
         Else 'QuestionParametersSet = False

@@ -27,21 +27,34 @@ Public Class ConversionTests
         End Using
     End Function
 
-    <Fact>
-    Public Sub AutoKSImportMakesAReachForEachKsnRun()
+    ''' <summary>Stream index 0 is a stream like any other: its first reach starts at its first point.</summary>
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub AutoKSImportMakesAReachForEachKsnRun(ByVal stream As Integer)
         Session.SetParameters()
         Dim matlab = Path.Combine(Session.Folder, "matlab")
         Directory.CreateDirectory(matlab)
-        File.WriteAllLines(Path.Combine(matlab, "river_ks_data.txt"), {"1 500000 4100000 1000 20", "1 500030 4100000 2000 20", "1 500060 4100000 3000 35", "1 500090 4100000 4000 35"})
+        File.WriteAllLines(Path.Combine(matlab, "river_ks_data.txt"), {"500000 4100000 1000 20", "500030 4100000 2000 20", "500060 4100000 3000 35", "500090 4100000 4000 35"}.Select(Function(l) stream & " " & l))
         Dim seen = Run(Of clsAddBatchKSstream)(matlab, "river_ks_data.txt", "txtxNewShapefileName", "ksn", "BatchKS")
 
         Assert.False(seen.Any(Function(s) s.StartsWith("Underlying code error")), String.Join(vbLf, seen))
         Dim reaches = NetTopologySuite.IO.Esri.Shapefile.ReadAllFeatures(Path.Combine(matlab, "ksn.shp"))
         Dim fields = {"Stream", "Easting", "Min_Area", "Max_Area", "Theta_Ref", "ksn", "Theta_Ref2", "ksn_new", "RMSpike", "SmoothWind", "ContIntv"}
-        Assert.Equal({1.0, 500030, 2000, 1000, -0.45, 20, 0, 0, 1, 250, 12}, fields.Select(Function(f) CDbl(reaches(0).Attributes(f))))
-        Assert.Equal({1.0, 500090, 4000, 3000, -0.45, 35, 0, 0, 1, 250, 12}, fields.Select(Function(f) CDbl(reaches(1).Attributes(f))))
+        Assert.Equal({stream, 500030, 2000, 1000, -0.45, 20, 0, 0, 1, 250, 12}, fields.Select(Function(f) CDbl(reaches(0).Attributes(f))))
+        Assert.Equal({stream, 500090, 4000, 3000, -0.45, 35, 0, 0, 1, 250, 12}, fields.Select(Function(f) CDbl(reaches(1).Attributes(f))))
+        Assert.Equal({500000.0, 500030}, reaches(0).Geometry.Coordinates.Select(Function(c) c.X))
         Assert.Equal({500030.0, 500060, 500060, 500090}, reaches(1).Geometry.Coordinates.Select(Function(c) c.X))
         Assert.Contains("ksn", Session.LayerNames())
+    End Sub
+
+    <Fact>
+    Public Sub AutoKSImportOfASingleKsnRunTakesMaxAreaFromItsFirstLine()
+        Session.SetParameters()
+        Session.Write("river_ks_data.txt", "1 500000 4100000 1000 20", "1 500030 4100000 2000 20")
+        Run(Of clsAddBatchKSstream)(Session.Folder, "river_ks_data.txt", "txtxNewShapefileName", "ksn", "BatchKS")
+
+        Assert.Equal({2000.0, 1000.0}, {"Min_Area", "Max_Area"}.Select(Function(f) CDbl(Session.ReadShapefile("ksn.shp").Single().Attributes(f))))
     End Sub
 
     <Fact>

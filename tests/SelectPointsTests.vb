@@ -56,6 +56,16 @@ Public Class SelectPointsTests
     End Sub
 
     <Fact>
+    Public Sub WithoutTheChosenDEMInTheMapNoFileIsSaidToBeReady()
+        Session.SetParameters()
+        Session.Map.Layers(Nothing, True).Next().Name = "renamed"
+        Dim seen = Pick(45, 75, "creek")
+
+        Assert.Contains(seen, Function(s) s.StartsWith("Underlying code error"))
+        Assert.DoesNotContain("Profile Tool: A file is ready for Matlab to read", seen)
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyNameWritesNothing()
         Session.SetParameters()
         Dim seen = Pick(45, 75, "")

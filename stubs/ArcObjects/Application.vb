@@ -59,15 +59,35 @@ Namespace ESRI.ArcGIS.Framework
         Inherits Form
         Implements IStepProgressor, IProgressDialog2
         Private ReadOnly Message As New Label With {.Dock = DockStyle.Fill}
+        Private ReadOnly Bar As New ProgressBar With {.Dock = DockStyle.Top, .Step = 1}
         Friend Sub New(ByVal tracker As CancelTracker)
             Dim cancel As New Button With {.Text = "Cancel", .Dock = DockStyle.Bottom}
             AddHandler cancel.Click, Sub() tracker.Cancel()
             Controls.Add(Message)
+            Controls.Add(Bar)
             Controls.Add(cancel)
             Size = New Drawing.Size(300, 120)
         End Sub
         Public Property MinRange As Integer Implements IStepProgressor.MinRange
+            Get
+                Return Bar.Minimum
+            End Get
+            Set(ByVal value As Integer)
+                Bar.Minimum = value
+            End Set
+        End Property
         Public Property MaxRange As Integer Implements IStepProgressor.MaxRange
+            Get
+                Return Bar.Maximum
+            End Get
+            Set(ByVal value As Integer)
+                Bar.Maximum = value
+            End Set
+        End Property
+        ''' <summary>Advances the bar by one.</summary>
+        Public Sub [Step]() Implements IStepProgressor.Step
+            Bar.PerformStep()
+        End Sub
         Public WriteOnly Property Description As String Implements IProgressDialog2.Description
             Set(ByVal value As String)
                 Message.Text = value

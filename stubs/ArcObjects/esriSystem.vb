@@ -51,6 +51,7 @@ Namespace ESRI.ArcGIS.esriSystem
     Public Interface IStepProgressor
         Property MinRange As Integer
         Property MaxRange As Integer
+        Sub [Step]()
     End Interface
 
     Public Interface ITrackCancel
