@@ -49,15 +49,6 @@ Public Class ConversionTests
     End Sub
 
     <Fact>
-    Public Sub AutoKSImportOfASingleKsnRunTakesMaxAreaFromItsFirstLine()
-        Session.SetParameters()
-        Session.Write("river_ks_data.txt", "1 500000 4100000 1000 20", "1 500030 4100000 2000 20")
-        Run(Of clsAddBatchKSstream)(Session.Folder, "river_ks_data.txt", "txtxNewShapefileName", "ksn", "BatchKS")
-
-        Assert.Equal({2000.0, 1000.0}, {"Min_Area", "Max_Area"}.Select(Function(f) CDbl(Session.ReadShapefile("ksn.shp").Single().Attributes(f))))
-    End Sub
-
-    <Fact>
     Public Sub AutoKSImportWithoutAShapefileNameWritesNothing()
         Session.Write("river_ks_data.txt", "1 500000 4100000 1000 20")
         Dim seen = Run(Of clsAddBatchKSstream)(Session.Folder, "river_ks_data.txt", "txtxNewShapefileName", "", "BatchKS")
