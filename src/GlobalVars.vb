@@ -47,7 +47,7 @@ Public Class GlobalVars
     Public Shared formPickingPtFrm As PickingPtFrm
     Public Shared formInputParamFrm As InputParamFrm
     Public Shared formNewRefForm As NewRefForm
-    Public Shared formBathKSForm As BatchKSForm
+    Public Shared formBatchKSForm As BatchKSForm
     Public Shared formSelectStreamsForm As SelectStreamsForm
 
     Public Shared NewRefFolder As String

@@ -101,13 +101,13 @@ Public Class SelectKnicksForm
                 appendArgs = New VarArray
                 Dim theProf As New clsProfiler90
                 Dim gp As Geoprocessor = New Geoprocessor
-                Dim NewShapefile2 As Boolean
+                Dim NewFCreated As Boolean
                 ' The target path is lblFolderDir plus NewShapefile. Example: "D:\out" and
                 ' "all.shp" give "D:\out\all.shp".
                 If (My.Computer.FileSystem.FileExists(lblFolderDir.Text & "\" & NewShapefile.Text) = False) Then
-                    NewShapefile2 = True
+                    NewFCreated = True
                 Else
-                    NewShapefile2 = False
+                    NewFCreated = False
                 End If
                 i = 0
                 ' The counter advances before the append step. KnickName already holds the current
@@ -121,13 +121,13 @@ Public Class SelectKnicksForm
                         ' converted name.
                         appendArgs.Add(GlobalVars.ArcmapFolder & "\" & KnickName & "_knick.shp")
                         appendArgs.Add(lblFolderDir.Text & "\" & NewShapefile.Text)
-                        ' Only the first file creates the target, by copying. NewShapefile2 is
+                        ' Only the first file creates the target, by copying. NewFCreated is
                         ' then cleared so every later file is appended to it. The target's
                         ' existence is checked once, before the loop, so an existing target is
                         ' only ever appended to.
-                        If NewShapefile2 Then
+                        If NewFCreated Then
                             gp.Execute("Copy_management", appendArgs, Nothing)
-                            NewShapefile2 = False
+                            NewFCreated = False
                         Else
                             gp.Execute("Append_management", appendArgs, Nothing)
                         End If
@@ -163,7 +163,7 @@ Public Class SelectKnicksForm
     ''' toggle and the list is rebuilt twice. Keep the two handlers identical.
     ''' </summary>
     Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged
-        Dim RecCt As Object
+        Dim tso As Object
         Try
             Dim Len1 As Object
             Dim objFile As Object
@@ -171,9 +171,9 @@ Public Class SelectKnicksForm
             Dim fs As Object
             Dim InitialFolder As String
             Dim myFolder As Object
-            Dim StringRead() As String
-            Dim Items As String
-            Dim ImportSuccess As Boolean
+            Dim theArray() As String
+            Dim theLine As String
+            Dim redflag As Boolean
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then 'list all files
                 fs = CreateObject("Scripting.filesystemobject")
                 myFolder = fs.GetFolder(GlobalVars.ArcmapFolder)
@@ -199,36 +199,35 @@ Public Class SelectKnicksForm
                 fs = CreateObject("Scripting.filesystemobject")
                 If fs.FileExists(InitialFolder & "\" & "location_ij.txt") Then
                     ' In FileSystemObject, mode 1 opens the file for reading only.
-                    RecCt = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
+                    tso = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
                     InputLBox.Items.Clear()
-                    Do While RecCt.atendofstream <> True
-                        Items = RecCt.readline
+                    Do While tso.atendofstream <> True
+                        theLine = tso.readline
                         ' Each location_ij.txt line is split on single spaces and the fifth token
                         ' (index 4) is taken as the file name. A line with fewer than five tokens
                         ' throws and falls to the catch. Doubled spaces produce empty tokens and
                         ' shift the index.
-                        StringRead = Split(Items, " ")
-                        If fs.FileExists(InitialFolder & "\" & StringRead(4) & "_knick.txt") Then
-                            InputLBox.Items.Add(LTrim(StringRead(4)))
+                        theArray = Split(theLine, " ")
+                        If fs.FileExists(InitialFolder & "\" & theArray(4) & "_knick.txt") Then
+                            InputLBox.Items.Add(LTrim(theArray(4)))
                         Else
-                            ' Despite its name, ImportSuccess becomes True when at least one
-                            ' listed name has no _knick.txt file, and that triggers the warning
-                            ' below.
-                            ImportSuccess = True
+                            ' redflag becomes True when at least one listed name has no _knick.txt
+                            ' file, and that triggers the warning below.
+                            redflag = True
                         End If
                     Loop
-                    RecCt.Close()
-                    If ImportSuccess Then
+                    tso.Close()
+                    If redflag Then
                         MsgBox("Not all selected records were imported", MsgBoxStyle.Information, "Warning")
                     End If
                 Else
                     MsgBox("location_ij.txt file does not exist", MsgBoxStyle.Information, "Please save parameters before proceeding")
                 End If
                 fs = Nothing
-                RecCt = Nothing
+                tso = Nothing
             End If
         Catch excep As System.Exception
-            If Not RecCt Is Nothing Then RecCt.Close()
+            If Not tso Is Nothing Then tso.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub
@@ -276,13 +275,13 @@ Public Class SelectKnicksForm
         End Try
     End Sub
     Private Sub SelectKnicksForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim RecCt As Object
+        Dim tso As Object
         Try
             Dim i, n As Integer
             Dim fs As Object
-            Dim StringRead() As String
-            Dim Items As String
-            Dim ImportSuccess As Boolean
+            Dim theArray() As String
+            Dim theLine As String
+            Dim redflag As Boolean
             If formParameterFrm Is Nothing Then
                 formParameterFrm = New ParameterFrm
             End If
@@ -322,28 +321,28 @@ Public Class SelectKnicksForm
             Dim InitialFolder As String = GlobalVars.ArcmapFolder
             fs = CreateObject("Scripting.filesystemobject")
             If fs.FileExists(InitialFolder & "\" & "location_ij.txt") Then
-                RecCt = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
+                tso = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
 
-                Do While RecCt.atendofstream <> True
-                    Items = RecCt.readline
-                    StringRead = Split(Items, " ")
-                    If fs.FileExists(InitialFolder & "\" & StringRead(4) & "_knick.txt") Then
-                        InputLBox.Items.Add(LTrim(StringRead(4)))
+                Do While tso.atendofstream <> True
+                    theLine = tso.readline
+                    theArray = Split(theLine, " ")
+                    If fs.FileExists(InitialFolder & "\" & theArray(4) & "_knick.txt") Then
+                        InputLBox.Items.Add(LTrim(theArray(4)))
                     Else
-                        ImportSuccess = True
+                        redflag = True
                     End If
                 Loop
-                RecCt.Close()
-                If ImportSuccess Then
+                tso.Close()
+                If redflag Then
                     MsgBox("Not all selected records were imported", MsgBoxStyle.Information, "Warning")
                 End If
             Else
                 MsgBox("location_ij.txt file does not exist", MsgBoxStyle.Information, "Please save parameters before proceeding")
             End If
             fs = Nothing
-            RecCt = Nothing
+            tso = Nothing
         Catch excep As System.Exception
-            If Not RecCt Is Nothing Then RecCt.Close()
+            If Not tso Is Nothing Then tso.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub
@@ -613,7 +612,7 @@ Public Class SelectKnicksForm
         End Try
     End Sub
     Private Sub Check1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.CheckedChanged
-        Dim RecCt As Object
+        Dim tso As Object
         Try
             Dim Len1 As Object
             Dim objFile As Object
@@ -621,9 +620,9 @@ Public Class SelectKnicksForm
             Dim fs As Object
             Dim InitialFolder As String
             Dim myFolder As Object
-            Dim StringRead() As String
-            Dim Items As String
-            Dim ImportSuccess As Boolean
+            Dim theArray() As String
+            Dim theLine As String
+            Dim redflag As Boolean
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then 'list all files
                 fs = CreateObject("Scripting.filesystemobject")
                 myFolder = fs.GetFolder(GlobalVars.ArcmapFolder)
@@ -643,29 +642,29 @@ Public Class SelectKnicksForm
                 InitialFolder = formParameterFrm.ArcMapFolder.Text
                 fs = CreateObject("Scripting.filesystemobject")
                 If fs.FileExists(InitialFolder & "\" & "location_ij.txt") Then
-                    RecCt = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
+                    tso = fs.opentextfile(InitialFolder & "\" & "location_ij.txt", 1)
                     InputLBox.Items.Clear()
-                    Do While RecCt.atendofstream <> True
-                        Items = RecCt.readline
-                        StringRead = Split(Items, " ")
-                        If fs.FileExists(InitialFolder & "\" & StringRead(4) & "_knick.txt") Then
-                            InputLBox.Items.Add(LTrim(StringRead(4)))
+                    Do While tso.atendofstream <> True
+                        theLine = tso.readline
+                        theArray = Split(theLine, " ")
+                        If fs.FileExists(InitialFolder & "\" & theArray(4) & "_knick.txt") Then
+                            InputLBox.Items.Add(LTrim(theArray(4)))
                         Else
-                            ImportSuccess = True
+                            redflag = True
                         End If
                     Loop
-                    RecCt.Close()
-                    If ImportSuccess Then
+                    tso.Close()
+                    If redflag Then
                         MsgBox("Not all selected records were imported", MsgBoxStyle.Information, "Warning")
                     End If
                 Else
                     MsgBox("location_ij.txt file does not exist", MsgBoxStyle.Information, "Please save parameters before proceeding")
                 End If
                 fs = Nothing
-                RecCt = Nothing
+                tso = Nothing
             End If
         Catch excep As System.Exception
-            If Not RecCt Is Nothing Then RecCt.Close()
+            If Not tso Is Nothing Then tso.Close()
             MsgBox(excep.ToString, MsgBoxStyle.Critical, "Underlying code error")
         End Try
     End Sub

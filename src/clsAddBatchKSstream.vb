@@ -109,13 +109,13 @@ Public Class clsAddBatchKSstream
 
         ' The form is built once and reused. A form shown with ShowDialog is hidden, not disposed,
         ' when closed, so the same instance can be shown again.
-        If formBathKSForm Is Nothing Then
-            formBathKSForm = New BatchKSForm
+        If formBatchKSForm Is Nothing Then
+            formBatchKSForm = New BatchKSForm
         End If
 
 
         ' Modal, so this call returns only after the user closes the form.
-        formBathKSForm.ShowDialog()
+        formBatchKSForm.ShowDialog()
 
 
     End Sub
