@@ -127,7 +127,7 @@ importerror:
         ArcMapDirSearch.Path = formParameterFrm.ArcMapDirSearch.Path
         Drive1.Drive = formParameterFrm.Drive1.Drive
         ' Every opening starts with the newer "_parameters.txt" filter.
-        UseOldNames.CheckState = 0
+        UseOldNames.CheckState = System.Windows.Forms.CheckState.Unchecked
         If UseOldNames.CheckState = System.Windows.Forms.CheckState.Checked Then
             ImportParametersFileList.Pattern = "*.txt"
             ImportParametersFileList.Refresh()

@@ -148,7 +148,7 @@ Imports ESRI.ArcGIS.ArcMapUI
 
                 Dim NewRef As Object
                 Dim ksn_new As Double
-                NewRef = CDbl(GlobalVars.NewRefConcavity)
+                NewRef = GlobalVars.NewRefConcavity
 
                 Dim Exponentation As Object
                 Dim bas As Double = 10

@@ -134,9 +134,9 @@ Imports ESRI.ArcGIS.ArcMapUI
 
             Dim NewRef As Object
             Dim ksn_new As Double
-            ' The concavity still comes from GlobalVars.NewRefConcavity, not from the form's
-            ' controls. A non-numeric value makes CDbl throw before any reach changes.
-            NewRef = CDbl(GlobalVars.NewRefConcavity)
+            ' The concavity comes from GlobalVars.NewRefConcavity, where NewRefForm stored it,
+            ' not from the form's controls.
+            NewRef = GlobalVars.NewRefConcavity
 
             Dim Exponentation As Object
             Dim bas As Double = 10
