@@ -211,7 +211,6 @@ Partial Public Class BatchKSForm
                 filename = txtxNewShapefileName.Text & ".shp"
                 fs.deletefile(PathName & "\" & filename)
             End If
-            PathName = ArcMapFolder.Text
             If fs.FileExists(PathName & "\" & txtxNewShapefileName.Text & ".shx") Then
                 filename = txtxNewShapefileName.Text & ".shx"
                 fs.deletefile(PathName & "\" & filename)
@@ -452,8 +451,6 @@ Partial Public Class BatchKSForm
             pFieldEdit = Nothing
 
             ' The attribute fields are defined as integers or doubles.
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -463,8 +460,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(1) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -474,8 +469,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(2) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -485,8 +478,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(3) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -496,8 +487,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(4) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -507,8 +496,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(5) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -518,8 +505,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(6) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -529,8 +514,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(7) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -540,8 +523,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(8) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -551,8 +532,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(9) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -562,8 +541,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(10) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit
@@ -575,8 +552,6 @@ Partial Public Class BatchKSForm
             pFldsEdit.Field(11) = pFieldEdit
             pFieldEdit = Nothing
 
-            pFieldEdit = New Field
-            pField = Nothing
             pField = New Field
             pFieldEdit = pField
             With pFieldEdit

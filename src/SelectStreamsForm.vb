@@ -89,13 +89,9 @@ Private Sub ArcMapFolder_TextChanged(ByVal eventSender As System.Object, ByVal e
 End Sub
 
 Private Sub BatchStreams_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BatchStreams.Click
-    Dim namestring As String
     Dim counter As Short
     Dim NewFCreated As Boolean
     Dim OpenStreamTable As Boolean
-    Dim pFCursor1 As IFeatureCursor
-    Dim pFeatureClass1 As IFeatureClass
-    Dim pFeature1 As IFeatureLayer
     If OutputLBox.Items.Count = 0 Then
         MsgBox("Please select streams to load", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Warning")
         Exit Sub
@@ -120,7 +116,6 @@ Private Sub BatchStreams_Click(ByVal eventSender As System.Object, ByVal eventAr
 
         appendArgs = Nothing
         appendArgs = New ESRI.ArcGIS.esriSystem.VarArray
-        Dim theArray As IArray
         Dim gp As GeoProcessor
 
 
@@ -186,7 +181,6 @@ Private Sub BatchStreams_Click(ByVal eventSender As System.Object, ByVal eventAr
         Dim MyLayers As IEnumLayer
         Dim aLayer As ILayer
         Dim FigureBaseName As String
-        Dim tempFeatureClass As IFeatureClass
         Dim tempFeatureLayer As IFeatureLayer
         Dim hotlink As IHotlinkContainer
         ' Passing True makes the enumeration also walk into group layers.
@@ -237,7 +231,6 @@ Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal e
     'Otherwise use the list box stored International
     ' code is reverse from that in the whoop whoop program
     Dim theFS As Object
-    Dim countslash
     If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
         theFS = CreateObject("Scripting.filesystemobject")
         Dim theFolder As Object
@@ -269,7 +262,7 @@ Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal e
         theFS = CreateObject("Scripting.filesystemobject")
         'try to open the _stream files
         Dim TargetDir As String
-        Dim tso As Object, theLine As String, theArray() As String, tempString As Object
+        Dim tso As Object, theLine As String, theArray() As String
         Dim redflag As Boolean
         TargetDir = formParameterFrm.ArcMapFolder.Text
         theFS = CreateObject("Scripting.filesystemobject")
@@ -328,18 +321,14 @@ Private Sub SelectStreamsForm_Load(ByVal eventSender As System.Object, ByVal eve
     'code is reverse from that in the whoop whoop program
     Try
 
-        Dim i, recordcounter As Integer
-        Dim EntireFileArray() As String
+        Dim i As Integer
 
         Dim ArrayOfFileElements() As String
         Dim tso As Object
         Dim theFS As Object
-        Dim TargetDir As String
-        Dim redFlag As Boolean
         Dim theLine As String
 
 
-        Dim gText As String
 
 
         If formParameterFrm Is Nothing Then
@@ -540,12 +529,10 @@ Public Function MakeArray(ByRef sWSFProgID As String, ByRef sDir As String) As I
     iCounter = 0
     Dim pDS2 As IDataset
     Dim pFeatureLayer As IFeatureLayer
-    Dim pFeatureLayer2 As IFeatureLayer
 
     GlobalVars.theFS = CreateObject("Scripting.filesystemobject")
     Dim pDS1 As IDataset
     Dim counter As Integer
-    Dim error_Renamed As Object
     counter = 1
     If GlobalVars.theFS.FileExists(formParameterFrm.ArcMapFolder.Text & "\" & NewShapefile.Text) And counter = 2 Then
         pDS2 = pFWS.OpenFeatureClass(File1.FileName)
@@ -706,7 +693,7 @@ Private Sub Check1_CheckedChanged(ByVal sender As System.Object, ByVal e As Syst
             theFS = CreateObject("Scripting.filesystemobject")
             Dim TargetDir As String
             TargetDir = GlobalVars.ArcmapFolder
-            Dim tso As Object, theLine As String, theArray() As String, tempString As Object
+            Dim tso As Object, theLine As String, theArray() As String
             Dim redflag As Boolean
             theFS = CreateObject("Scripting.filesystemobject")
             If theFS.fileexists(TargetDir + "\location_ij.txt") Then
