@@ -328,9 +328,6 @@ Private Sub SelectStreamsForm_Load(ByVal eventSender As System.Object, ByVal eve
         Dim theFS As Object
         Dim theLine As String
 
-
-
-
         If formParameterFrm Is Nothing Then
             formParameterFrm = New ParameterFrm
         End If
